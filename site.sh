@@ -48,7 +48,11 @@ start() {
     fastcgi-mono-server4 /applications=/:"$ROOT/src" /socket=tcp:127.0.0.1:9000 >"$RUN/fastcgi.log" 2>&1 &
     echo $! > "$RUN/fastcgi.pid"
     nginx -p "$RUN/" -c "$ROOT/nginx.conf"
-    for _ in $(seq 120); do curl -s -o /dev/null http://127.0.0.1:8080/login.aspx && break; sleep 1; done
+    for i in $(seq 120); do
+        curl -sf -o /dev/null http://127.0.0.1:8080/login.aspx && break
+        [ "$i" = 120 ] && { echo "The site did not answer; see run/*.log" >&2; exit 1; }
+        sleep 1
+    done
     echo "Site: http://127.0.0.1:8080/privado/pacienteconsulta.aspx"
     echo "Sign-in users (stand-in, see web.config): drlopez / lopez2026, drgarcia / garcia2026"
 }
