@@ -1155,7 +1155,6 @@ Namespace ASP
                 vbTab & "        });" & vbCrLf &
                 vbCrLf &
                 vbTab & "        el.multiselect('refresh');" & vbCrLf &
-                vbTab & "        $('#divsubpartes').hide();" & vbCrLf &
                 vbTab & "        console.log(""fin del que carga los sintomas"");" & vbCrLf &
                 vbCrLf &
                 vbTab & "        $('.ui-multiselect').css('width', '100%');" & vbCrLf &

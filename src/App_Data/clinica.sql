@@ -52,3 +52,55 @@ INSERT INTO espera (idpaciente, usuario, correlativo, atendido) VALUES
     (5, 'drgarcia', 2, 0),
     (4, 'drgarcia', 1, 0),
     (6, 'drgarcia', 3, 0);
+
+-- Body parts: the eight areas of the body map (ids 1-8, no parent) and their subparts, which may
+-- have subparts of their own. sexo: 'A' for both, else 'M' or 'F'. At most ten under one parent.
+CREATE TABLE partecuerpo (
+    idparte INT PRIMARY KEY,
+    idpadre INT NULL,
+    nombre VARCHAR(60) NOT NULL,
+    sexo ENUM('A', 'M', 'F') NOT NULL DEFAULT 'A',
+    FOREIGN KEY (idpadre) REFERENCES partecuerpo (idparte)
+);
+
+CREATE TABLE sintoma (
+    idsintoma INT AUTO_INCREMENT PRIMARY KEY,
+    idparte INT NOT NULL,
+    descripcion VARCHAR(100) NOT NULL,
+    sexo ENUM('A', 'M', 'F') NOT NULL DEFAULT 'A',
+    FOREIGN KEY (idparte) REFERENCES partecuerpo (idparte)
+);
+
+INSERT INTO partecuerpo (idparte, idpadre, nombre, sexo) VALUES
+    (1, NULL, 'Cabeza', 'A'), (2, NULL, 'Cuello', 'A'), (3, NULL, 'Hombros, brazos y manos', 'A'),
+    (4, NULL, 'Torax', 'A'), (5, NULL, 'Abdomen', 'A'), (6, NULL, 'Genitales', 'A'),
+    (7, NULL, 'Piernas', 'A'), (8, NULL, 'Pies', 'A'),
+    (11, 1, 'Ojos', 'A'), (12, 1, 'Oidos', 'A'), (13, 1, 'Nariz', 'A'), (14, 1, 'Boca', 'A'), (15, 1, 'Cuero cabelludo', 'A'),
+    (141, 14, 'Dientes', 'A'), (142, 14, 'Lengua', 'A'), (143, 14, 'Garganta', 'A'),
+    (21, 2, 'Nuca', 'A'), (22, 2, 'Tiroides', 'A'),
+    (31, 3, 'Hombros', 'A'), (32, 3, 'Brazos', 'A'), (33, 3, 'Manos', 'A'),
+    (321, 32, 'Codo', 'A'), (322, 32, 'Antebrazo', 'A'), (331, 33, 'Dedos', 'A'), (332, 33, 'Muneca', 'A'),
+    (41, 4, 'Pecho', 'A'), (42, 4, 'Pulmones', 'A'), (43, 4, 'Corazon', 'A'), (44, 4, 'Mamas', 'A'),
+    (51, 5, 'Estomago', 'A'), (52, 5, 'Higado', 'A'), (53, 5, 'Intestinos', 'A'), (54, 5, 'Rinones', 'A'),
+    (61, 6, 'Pene', 'M'), (62, 6, 'Testiculos', 'M'),
+    (64, 6, 'Utero', 'F'), (65, 6, 'Ovarios', 'F'), (66, 6, 'Vagina', 'F'), (67, 6, 'Vias urinarias', 'A'),
+    (671, 67, 'Vejiga', 'A'), (672, 67, 'Uretra', 'A'), (673, 67, 'Prostata', 'M'),
+    (71, 7, 'Cadera', 'A'), (72, 7, 'Muslo', 'A'), (73, 7, 'Rodilla', 'A'), (74, 7, 'Pantorrilla', 'A'),
+    (81, 8, 'Tobillo', 'A'), (82, 8, 'Planta', 'A'), (83, 8, 'Dedos del pie', 'A');
+
+INSERT INTO sintoma (idparte, descripcion, sexo) VALUES
+    (11, 'Vision borrosa', 'A'), (11, 'Ojos rojos', 'A'), (11, 'Lagrimeo', 'A'),
+    (12, 'Dolor de oido', 'A'), (12, 'Zumbido', 'A'), (13, 'Congestion nasal', 'A'), (13, 'Sangrado nasal', 'A'),
+    (14, 'Llagas', 'A'), (14, 'Mal aliento', 'A'), (15, 'Caida del cabello', 'A'),
+    (141, 'Dolor dental', 'A'), (142, 'Lengua blanca', 'A'), (143, 'Dolor de garganta', 'A'),
+    (21, 'Rigidez de nuca', 'A'), (22, 'Bocio', 'A'),
+    (31, 'Dolor de hombro', 'A'), (32, 'Entumecimiento', 'A'), (33, 'Temblor', 'A'),
+    (321, 'Dolor de codo', 'A'), (322, 'Calambres en el antebrazo', 'A'), (331, 'Hinchazon de dedos', 'A'), (332, 'Dolor de muneca', 'A'),
+    (41, 'Dolor de pecho', 'A'), (42, 'Tos', 'A'), (42, 'Dificultad para respirar', 'A'), (43, 'Palpitaciones', 'A'),
+    (44, 'Dolor mamario', 'A'), (44, 'Secrecion del pezon', 'F'), (44, 'Ginecomastia', 'M'),
+    (51, 'Acidez', 'A'), (51, 'Nauseas', 'A'), (52, 'Ictericia', 'A'), (53, 'Diarrea', 'A'), (53, 'Estrenimiento', 'A'), (54, 'Dolor lumbar', 'A'),
+    (61, 'Secrecion uretral', 'M'), (62, 'Dolor testicular', 'M'), (673, 'Dificultad para orinar', 'M'),
+    (64, 'Dolor menstrual', 'F'), (65, 'Dolor pelvico', 'F'), (66, 'Flujo vaginal', 'F'),
+    (67, 'Orina turbia', 'A'), (671, 'Ardor al orinar', 'A'), (672, 'Goteo', 'A'),
+    (71, 'Dolor de cadera', 'A'), (72, 'Calambres', 'A'), (73, 'Dolor de rodilla', 'A'), (74, 'Varices', 'A'),
+    (81, 'Esguince', 'A'), (82, 'Dolor plantar', 'A'), (83, 'Una encarnada', 'A');
