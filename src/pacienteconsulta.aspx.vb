@@ -166,7 +166,6 @@ Namespace ASP
                 vbCrLf &
                 vbCrLf &
                 vbCrLf &
-                "            var direction = 'right';" & vbCrLf &
                 vbCrLf &
                 "            //Calcula la posiciÃ³n actual del contenedor" & vbCrLf &
                 "            position = $('#slider').scrollLeft();" & vbCrLf &
@@ -410,7 +409,7 @@ Namespace ASP
                 "            }" & vbCrLf &
                 "        }" & vbCrLf &
                 "        function historialNuevosi(msg) {" & vbCrLf &
-                "            " & vbCrLf &
+                "            $(""#slidesContainer"").html("""");" & vbCrLf &
                 "            var htmlindicacion ='';" & vbCrLf &
                 "            var htmlmedicamento = '';" & vbCrLf &
                 "            var htmlsintoma = '';" & vbCrLf &

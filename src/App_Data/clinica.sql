@@ -104,3 +104,62 @@ INSERT INTO sintoma (idparte, descripcion, sexo) VALUES
     (67, 'Orina turbia', 'A'), (671, 'Ardor al orinar', 'A'), (672, 'Goteo', 'A'),
     (71, 'Dolor de cadera', 'A'), (72, 'Calambres', 'A'), (73, 'Dolor de rodilla', 'A'), (74, 'Varices', 'A'),
     (81, 'Esguince', 'A'), (82, 'Dolor plantar', 'A'), (83, 'Una encarnada', 'A');
+
+-- Indications (tipo 1) and medicines (tipo 2); the page shows and sends back the name.
+CREATE TABLE tratamiento (
+    nombre VARCHAR(100) PRIMARY KEY,
+    tipo TINYINT NOT NULL,
+    existencia INT NOT NULL DEFAULT 0
+);
+
+-- A saved consultation: usuario is what the page sends.
+CREATE TABLE consulta (
+    idconsulta INT AUTO_INCREMENT PRIMARY KEY,
+    fecha DATETIME NOT NULL,
+    idpaciente INT NOT NULL,
+    usuario INT NOT NULL,
+    FOREIGN KEY (idpaciente) REFERENCES paciente (idpaciente)
+);
+
+CREATE TABLE consultasintoma (
+    idconsulta INT NOT NULL,
+    idsintoma INT NOT NULL,
+    observaciones VARCHAR(500) NOT NULL DEFAULT '',
+    FOREIGN KEY (idconsulta) REFERENCES consulta (idconsulta),
+    FOREIGN KEY (idsintoma) REFERENCES sintoma (idsintoma)
+);
+
+-- The medicines and indications of a consultation.
+CREATE TABLE consultatratamiento (
+    idconsulta INT NOT NULL,
+    nombre VARCHAR(100) NOT NULL,
+    observaciones VARCHAR(500) NOT NULL DEFAULT '',
+    FOREIGN KEY (idconsulta) REFERENCES consulta (idconsulta),
+    FOREIGN KEY (nombre) REFERENCES tratamiento (nombre)
+);
+
+INSERT INTO tratamiento (nombre, tipo, existencia) VALUES
+    ('Reposo en cama', 1, 0), ('Reposo relativo', 1, 0), ('Dieta blanda', 1, 0), ('Dieta sin sal', 1, 0),
+    ('Abundantes liquidos', 1, 0), ('Compresas frias', 1, 0), ('Compresas calientes', 1, 0),
+    ('Ejercicio moderado', 1, 0), ('Control en una semana', 1, 0), ('Examen de sangre', 1, 0),
+    ('Paracetamol 500 mg', 2, 120), ('Ibuprofeno 400 mg', 2, 80), ('Amoxicilina 500 mg', 2, 0),
+    ('Omeprazol 20 mg', 2, 45), ('Loratadina 10 mg', 2, 0), ('Salbutamol inhalador', 2, 12),
+    ('Metformina 850 mg', 2, 60), ('Diclofenaco gel', 2, 0), ('Naproxeno 250 mg', 2, 30);
+
+-- Earlier consultations: two of Juan Perez, so that his history is a slider before any save,
+-- and one of Ana Torres, whose history has two slides after a save.
+INSERT INTO consulta (idconsulta, fecha, idpaciente, usuario) VALUES
+    (1, '2026-09-14 09:30:00', 1, 1),
+    (2, '2026-11-20 10:15:00', 1, 1),
+    (3, '2026-10-02 16:40:00', 4, 1);
+INSERT INTO consultasintoma (idconsulta, idsintoma, observaciones)
+    SELECT 1, idsintoma, 'Al agacharse' FROM sintoma WHERE descripcion = 'Dolor lumbar'
+    UNION ALL SELECT 2, idsintoma, 'Seca, por las noches' FROM sintoma WHERE descripcion = 'Tos'
+    UNION ALL SELECT 3, idsintoma, 'Despues de comer' FROM sintoma WHERE descripcion = 'Acidez';
+INSERT INTO consultatratamiento (idconsulta, nombre, observaciones) VALUES
+    (1, 'Ibuprofeno 400 mg', 'Cada 12 horas por 5 dias'),
+    (1, 'Compresas calientes', ''),
+    (2, 'Salbutamol inhalador', '2 inhalaciones cada 8 horas'),
+    (2, 'Abundantes liquidos', ''),
+    (3, 'Omeprazol 20 mg', 'Una en ayunas por 14 dias'),
+    (3, 'Dieta blanda', 'Sin picante ni cafe');
