@@ -4,11 +4,10 @@ set -euo pipefail
 cd "$(dirname "$0")"
 ROOT=$PWD
 RUN=$ROOT/run
-DB="mariadb --no-defaults --socket=$RUN/mysql.sock -uroot"
 
 install() {
     apt-get update
-    DEBIAN_FRONTEND=noninteractive apt-get install -y --no-install-recommends mariadb-server nginx-light \
+    DEBIAN_FRONTEND=noninteractive apt-get install -y --no-install-recommends curl mariadb-server nginx-light \
         mono-fastcgi-server4 libmono-system-web-extensions4.0-cil libmono-system-web-services4.0-cil libmono-system-data4.0-cil
     npm ci --no-audit --no-fund
     dotnet restore src/App.vbproj
@@ -44,7 +43,7 @@ start() {
     mariadbd --no-defaults --datadir="$RUN/mysql" --socket="$RUN/mysql.sock" --pid-file="$RUN/mysql.pid" \
         --port=3306 --bind-address=127.0.0.1 --user="$(id -un)" --log-error="$RUN/mysql.log" &
     for _ in $(seq 60); do mariadb-admin --no-defaults --socket="$RUN/mysql.sock" -uroot ping >/dev/null 2>&1 && break; sleep 0.5; done
-    $DB < src/App_Data/clinica.sql
+    mariadb --no-defaults --socket="$RUN/mysql.sock" -uroot < src/App_Data/clinica.sql
     fastcgi-mono-server4 /applications=/:"$ROOT/src" /socket=tcp:127.0.0.1:9000 >"$RUN/fastcgi.log" 2>&1 &
     echo $! > "$RUN/fastcgi.pid"
     nginx -p "$RUN/" -c "$ROOT/nginx.conf"
@@ -65,8 +64,8 @@ stop() {
 }
 
 test() {
-    start
     trap stop EXIT
+    start
     dotnet test tests/Tests.vbproj --nologo
 }
 
