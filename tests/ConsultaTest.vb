@@ -20,8 +20,7 @@ Public Class ConsultaTest
     End Function
 
     Private Shared Function EnEspera(ByVal usuario As String) As Integer()
-        Dim lista = Llamar("WSConsultamedica.asmx/ConsultaCreaPacientes", "{cadenabusqueda:"""",usuario: """ & usuario & """}")
-        Return lista.EnumerateArray().Select(Function(p) p.GetProperty("idpaciente").GetInt32()).ToArray()
+        Return Ids(Llamar("WSConsultamedica.asmx/ConsultaCreaPacientes", "{cadenabusqueda:"""",usuario: """ & usuario & """}"))
     End Function
 
     <Fact>

@@ -6,9 +6,12 @@ Public Class CuerpoTest
         Return lista.EnumerateArray().ToDictionary(Function(p) p.GetProperty("nombre").GetString(), Function(p) p.GetProperty("hijos").GetInt32())
     End Function
 
-    Private Shared Function Sintomas(ByVal idsubparte As Integer, ByVal sexo As String) As String()
-        Dim lista = Llamar("WSConsultamedica.asmx/ConsultaDatos", "{idsubpartedelcuerpo: """ & idsubparte & """,sexo: """ & sexo & """}")
-        Return lista.EnumerateArray().Select(Function(s) s.GetProperty("descripcion").GetString()).ToArray()
+    Private Shared Function Sintomas(ByVal idsubparte As Integer, ByVal sexo As String) As JsonElement()
+        Return Llamar("WSConsultamedica.asmx/ConsultaDatos", "{idsubpartedelcuerpo: """ & idsubparte & """,sexo: """ & sexo & """}").EnumerateArray().ToArray()
+    End Function
+
+    Private Shared Function Descripciones(ByVal sintomas As JsonElement()) As String()
+        Return sintomas.Select(Function(s) s.GetProperty("descripcion").GetString()).ToArray()
     End Function
 
     <Fact>
@@ -26,10 +29,10 @@ Public Class CuerpoTest
 
     <Fact>
     Sub SintomasDeUnaSubParte()
-        Assert.Equal({"Lagrimeo", "Ojos rojos", "Vision borrosa"}, Sintomas(11, "F"))
+        Dim ojos = Sintomas(11, "F")
+        Assert.Equal({"Lagrimeo", "Ojos rojos", "Vision borrosa"}, Descripciones(ojos))
         ' The page keeps idsintoma as the option's value and sends it back on saving.
-        Dim lagrimeo = Llamar("WSConsultamedica.asmx/ConsultaDatos", "{idsubpartedelcuerpo: ""11"",sexo: ""F""}")(0)
-        Assert.Equal(3, lagrimeo.GetProperty("idsintoma").GetInt32())
+        Assert.Equal(3, ojos(0).GetProperty("idsintoma").GetInt32())
     End Sub
 
     <Fact>
@@ -39,8 +42,8 @@ Public Class CuerpoTest
         Assert.Equal({"Utero", "Ovarios", "Vagina", "Vias urinarias"}, mujer.Keys.ToArray())
         Assert.Equal(3, hombre("Vias urinarias"))
         Assert.Equal(2, mujer("Vias urinarias"))
-        Assert.Equal({"Dolor mamario", "Ginecomastia"}, Sintomas(44, "M"))
-        Assert.Equal({"Dolor mamario", "Secrecion del pezon"}, Sintomas(44, "F"))
+        Assert.Equal({"Dolor mamario", "Ginecomastia"}, Descripciones(Sintomas(44, "M")))
+        Assert.Equal({"Dolor mamario", "Secrecion del pezon"}, Descripciones(Sintomas(44, "F")))
     End Sub
 
 End Class

@@ -1,10 +1,6 @@
 ''' <summary>The waiting list and the current patient, with the JSON text the page's script sends.</summary>
 Public Class PacientesTest
 
-    Private Shared Function Ids(ByVal lista As JsonElement) As Integer()
-        Return lista.EnumerateArray().Select(Function(p) p.GetProperty("idpaciente").GetInt32()).ToArray()
-    End Function
-
     <Fact>
     Sub ListaDeEsperaDelUsuarioEnOrdenDeTurno()
         Dim lista = Llamar("WSConsultamedica.asmx/ConsultaCreaPacientes", "{cadenabusqueda:"""",usuario: ""drlopez""}")

@@ -24,4 +24,9 @@ Module Sitio
         End Using
     End Function
 
+    ''' <summary>The patient ids of a waiting list, in its order.</summary>
+    Function Ids(ByVal lista As JsonElement) As Integer()
+        Return lista.EnumerateArray().Select(Function(p) p.GetProperty("idpaciente").GetInt32()).ToArray()
+    End Function
+
 End Module
