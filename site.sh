@@ -20,12 +20,13 @@ build() {
     dotnet build stubs/Stubs.vbproj --nologo -v q
     # Front-end libraries from node_modules, to the paths the page loads.
     local n=node_modules
-    mkdir -p src/js/mylibs src/css src/privado/source
+    mkdir -p src/js/mylibs src/css src/privado/source src/privado/img
     cp $n/jquery/tmp/jquery.js src/js/jquery-1.8.2.min.js
     cp $n/jquery-ui-dist/jquery-ui.min.js src/js/jquery-ui-1.8.24.custom.min.js
     cp $n/jquery-ui-dist/jquery-ui.min.css src/css/jquery-ui-1.8.24.custom.css
     cp -r $n/jquery-ui-dist/images src/css/
-    cp $n/fancybox/dist/js/jquery.fancybox.pack.js $n/fancybox/dist/css/jquery.fancybox.css $n/fancybox/dist/img/* src/privado/source/
+    cp $n/fancybox/dist/js/jquery.fancybox.pack.js $n/fancybox/dist/css/jquery.fancybox.css src/privado/source/
+    cp $n/fancybox/dist/img/* src/privado/img/
     cp $n/jquery-ui-multiselect-widget/src/jquery.multiselect.js src/js/jquery.multiselect.js
     cp $n/jquery-ui-multiselect-widget/jquery.multiselect.css src/css/jquery.multiselect.css
     cp $n/maphilight/jquery.maphilight.js src/js/map.hilight.js
