@@ -8,7 +8,8 @@ RUN=$ROOT/run
 install() {
     apt-get update
     DEBIAN_FRONTEND=noninteractive apt-get install -y --no-install-recommends curl mariadb-server nginx-light \
-        mono-fastcgi-server4 libmono-system-web-extensions4.0-cil libmono-system-web-services4.0-cil libmono-system-data4.0-cil
+        mono-fastcgi-server4 libmono-system-web-extensions4.0-cil libmono-system-web-services4.0-cil libmono-system-data4.0-cil \
+        chromium chromium-driver
     npm ci --no-audit --no-fund
     dotnet restore src/App.vbproj
     dotnet restore stubs/Stubs.vbproj

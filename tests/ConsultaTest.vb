@@ -59,6 +59,20 @@ Public Class ConsultaTest
     End Sub
 
     <Fact>
+    Sub ElHistorialAbiertoDosVecesMuestraCadaConsultaUnaVez()
+        Using navegador = Abrir("drlopez", "lopez2026")
+            Elegir(navegador, "Juan")
+            For vez = 1 To 2
+                navegador.FindElement(By.Id("btnultimareceta")).Click()
+                Esperar(navegador, Function() navegador.FindElements(By.CssSelector(".fancybox-close")).Any(Function(c) c.Displayed))
+                navegador.FindElement(By.CssSelector(".fancybox-close")).Click()
+                Esperar(navegador, Function() navegador.FindElements(By.CssSelector(".fancybox-overlay")).Count = 0)
+            Next
+            Assert.Equal(2, navegador.FindElements(By.CssSelector("#slidesContainer .slide")).Count)
+        End Using
+    End Sub
+
+    <Fact>
     Sub FilaRechazadaDevuelveErrorYNoGuardaNada()
         Dim mensaje = Guardar("{""observaciones"":"""",""idsintoma"":""999""}", "{""observaciones"":"""",""idmedicina"":""Ibuprofeno 400 mg""}", "", 6)
         Assert.StartsWith("ERROR", mensaje)
