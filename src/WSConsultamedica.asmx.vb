@@ -52,7 +52,7 @@ Public Class WSConsultamedica
     ''' </summary>
     <WebMethod()>
     Public Function RecetaGuardar(ByVal arregloSintoma As Dictionary(Of String, String)(), ByVal arregloMedicina As Dictionary(Of String, String)(),
-                                  ByVal arregloTratamiento As Dictionary(Of String, String)(), ByVal usuario As Integer, ByVal idpaciente As Integer) As String
+                                  ByVal arregloTratamiento As Dictionary(Of String, String)(), ByVal usuario As String, ByVal idpaciente As Integer) As String
         Try
             Using conexion = Conectar(), transaccion = conexion.BeginTransaction()
                 Dim consulta = Comando(conexion, transaccion, "INSERT INTO consulta (fecha, idpaciente, usuario) VALUES (NOW(), @idpaciente, @usuario)",

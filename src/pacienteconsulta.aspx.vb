@@ -651,7 +651,7 @@ Namespace ASP
                 "                                if (parseFloat(this.hijos) > 0) id = 'papa';" & vbCrLf &
                 "                                else id = 'hijo';" & vbCrLf &
                 vbCrLf &
-                "                                html = html + '<a href=""#"" id=""' + id + contador + escapehtml(this.idsubparte) + '"" class=""subparte"" >' + escapehtml(this.nombre) + '</a><br/>';" & vbCrLf &
+                "                                html = html + '<a href=""#"" id=""' + id + (contador % 10) + escapehtml(this.idsubparte) + '"" class=""subparte"" >' + escapehtml(this.nombre) + '</a><br/>';" & vbCrLf &
                 "                                contador++;" & vbCrLf &
                 vbCrLf &
                 "                            });" & vbCrLf &
@@ -694,7 +694,7 @@ Namespace ASP
                 vbCrLf &
                 "            $(""#btnguardar"").click(function () {" & vbCrLf &
                 "                var pacienteactivo = document.getElementById('pacienteactivo');" & vbCrLf &
-                "                var usuario = 1;" & vbCrLf &
+                "                var usuario = document.getElementById('idusuario').innerHTML;" & vbCrLf &
                 vbCrLf &
                 "                var totalmedicinas = 0;" & vbCrLf &
                 "                var totalsintomas = 0;" & vbCrLf &
@@ -781,7 +781,7 @@ Namespace ASP
                 "                    $.ajax({" & vbCrLf &
                 "                        type: ""POST""," & vbCrLf &
                 "                        url: ""../WSConsultamedica.asmx/RecetaGuardar""," & vbCrLf &
-                "                        data: ""{'arregloSintoma':"" + JSON.stringify(arregloSintoma) + "",'arregloMedicina':"" + JSON.stringify(arregloMedicina) + "",'arregloTratamiento':"" + JSON.stringify(arregloTratamiento) + "",'usuario':"" + usuario + "",'idpaciente':"" + pacienteactivo.value + ""}""," & vbCrLf &
+                "                        data: ""{'arregloSintoma':"" + JSON.stringify(arregloSintoma) + "",'arregloMedicina':"" + JSON.stringify(arregloMedicina) + "",'arregloTratamiento':"" + JSON.stringify(arregloTratamiento) + "",'usuario':"" + JSON.stringify(usuario) + "",'idpaciente':"" + pacienteactivo.value + ""}""," & vbCrLf &
                 "                        contentType: ""application/json; charset=utf-8""," & vbCrLf &
                 "                        dataType: ""json""," & vbCrLf &
                 "                        success: guardarecetasi," & vbCrLf &
@@ -1408,7 +1408,7 @@ Namespace ASP
                 "        <!--TORAX-->" & vbCrLf &
                 "        <area shape=""poly"" id=""torax4"" class=""subparte"" coords=""98,91,90,94,83,98,77,103,71,111,71,121,73,132,77,144,84,150,93,155,101,153,111,149,121,147,130,147,140,150,151,151,161,147,167,140,172,132,173,125,175,116,177,109,176,102,171,97,169,94,165,90,163,87,159,89,155,91,148,92,141,94,136,96,133,96,129,102,127,98,124,96,121,94,117,94,113,94,109,93,105,93,103,94,"" href=""#"" alt="""" title=""""   />" & vbCrLf &
                 "        <!--ABDOMEN-->" & vbCrLf &
-                "        <area shape=""poly"" id=""abdom5"" class=""subparte"" coords=""126,146,123,146,121,147,115,148,110,150,106,152,101,154,97,158,94,162,89,162,86,163,82,164,79,164,77,164,74,165,77,172,82,178,83,183,83,190,83,195,82,201,81,207,81,214,80,222,87,226,94,230,101,232,108,234,115,234,123,235,131,236,137,236,143,234,150,234,155,231,160,230,163,228,163,224,163,218,163,212,163,208,163,202,163,198,163,194,163,188,163,184,165,180,165,176,165,170,167,164,165,160,161,158,158,155,155,154,151,152,147,151,144,150,141,150,137,150,133,148,"" alt="""" title=""""   />" & vbCrLf &
+                "        <area shape=""poly"" id=""abdom5"" class=""subparte"" coords=""126,146,123,146,121,147,115,148,110,150,106,152,101,154,97,158,94,162,89,162,86,163,82,164,79,164,77,164,74,165,77,172,82,178,83,183,83,190,83,195,82,201,81,207,81,214,80,222,87,226,94,230,101,232,108,234,115,234,123,235,131,236,137,236,143,234,150,234,155,231,160,230,163,228,163,224,163,218,163,212,163,208,163,202,163,198,163,194,163,188,163,184,165,180,165,176,165,170,167,164,165,160,161,158,158,155,155,154,151,152,147,151,144,150,141,150,137,150,133,148,"" href=""#"" alt="""" title=""""   />" & vbCrLf &
                 "        <!--GENITALES-->" & vbCrLf &
                 "        <area shape=""poly"" id=""parte6"" class=""subparte"" coords=""92,233,99,244,104,256,109,266,114,276,117,283,121,283,129,275,136,265,143,257,148,248,155,241,160,235,165,228,165,220,151,227,144,229,133,229,120,229,107,228,98,225,90,223,79,220,86,229,93,234"" href=""#"" />" & vbCrLf &
                 "        <!--CIATICO-->" & vbCrLf &

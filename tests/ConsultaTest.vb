@@ -8,7 +8,7 @@ Public Class ConsultaTest
 
     Private Shared Function Guardar(ByVal sintomas As String, ByVal medicinas As String, ByVal tratamientos As String, ByVal idpaciente As Integer) As String
         Return Llamar("WSConsultamedica.asmx/RecetaGuardar", "{'arregloSintoma':[" & sintomas & "],'arregloMedicina':[" & medicinas &
-                      "],'arregloTratamiento':[" & tratamientos & "],'usuario':1,'idpaciente':" & idpaciente & "}").GetString()
+                      "],'arregloTratamiento':[" & tratamientos & "],'usuario':'drgarcia','idpaciente':" & idpaciente & "}").GetString()
     End Function
 
     Private Shared Function Historial(ByVal idpaciente As Integer) As JsonElement
@@ -56,6 +56,26 @@ Public Class ConsultaTest
         Assert.Equal({"Reposo en cama: Tres dias"}, Detalle(consultas(0), "indicacion"))
         Assert.Equal({"Acidez: Despues de comer"}, Detalle(consultas(1), "sintoma"))
         Assert.DoesNotContain(4, EnEspera("drgarcia"))
+    End Sub
+
+    <Fact>
+    Sub LaPaginaGuardaLaConsultaBajoElUsuarioConectado()
+        Using navegador = Abrir("drgarcia", "garcia2026")
+            Elegir(navegador, "Luis")
+            Tocar(navegador, 126, 30).First(Function(a) a.Text = "Ojos").Click()
+            Esperar(navegador, Function() True)
+            navegador.FindElement(By.CssSelector("button.ui-multiselect")).Click()
+            navegador.FindElement(By.XPath("//label[contains(., 'Lagrimeo')]")).Click()
+            navegador.FindElement(By.Id("btnguardar")).Click()
+            Esperar(navegador, Function() navegador.FindElements(By.CssSelector(".jGrowl-message")).Any())
+            Assert.Equal("Consulta guardada correctamente", navegador.FindElement(By.CssSelector(".jGrowl-message")).Text)
+        End Using
+        Using conexion As New MySqlConnection("Server=127.0.0.1;Port=3306;User ID=clinica;Password=clinica;Database=clinica")
+            conexion.Open()
+            Dim consulta As New MySqlCommand("SELECT usuario FROM consulta WHERE idpaciente = @idpaciente", conexion)
+            consulta.Parameters.AddWithValue("@idpaciente", 5)
+            Assert.Equal("drgarcia", CStr(consulta.ExecuteScalar()))
+        End Using
     End Sub
 
     <Fact>

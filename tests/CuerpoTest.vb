@@ -46,4 +46,18 @@ Public Class CuerpoTest
         Assert.Equal({"Dolor mamario", "Secrecion del pezon"}, Descripciones(Sintomas(44, "F")))
     End Sub
 
+    <Fact>
+    Sub EnLaPaginaElAbdomenSeAbreConElTecladoYSuDuodecimaSubParteCargaSusSintomas()
+        Using navegador = Abrir("drlopez", "lopez2026")
+            Elegir(navegador, "Juan")
+            navegador.FindElement(By.Id("abdom5")).SendKeys(Keys.Enter)
+            Esperar(navegador, Function() navegador.FindElement(By.Id("divsubpartes")).Displayed)
+            Dim abdomen = navegador.FindElements(By.CssSelector("#detalledepartes a"))
+            Assert.Equal(12, abdomen.Count)
+            abdomen(11).Click()
+            Esperar(navegador, Function() True)
+            Assert.Equal({"Hernia"}, SintomasOfrecidos(navegador))
+        End Using
+    End Sub
+
 End Class

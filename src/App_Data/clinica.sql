@@ -54,7 +54,7 @@ INSERT INTO espera (idpaciente, usuario, correlativo, atendido) VALUES
     (6, 'drgarcia', 3, 0);
 
 -- Body parts: the eight areas of the body map (ids 1-8, no parent) and their subparts, which may
--- have subparts of their own. sexo: 'A' for both, else 'M' or 'F'. At most ten under one parent.
+-- have subparts of their own. sexo: 'A' for both, else 'M' or 'F'.
 CREATE TABLE partecuerpo (
     idparte INT PRIMARY KEY,
     idpadre INT NULL,
@@ -82,6 +82,8 @@ INSERT INTO partecuerpo (idparte, idpadre, nombre, sexo) VALUES
     (321, 32, 'Codo', 'A'), (322, 32, 'Antebrazo', 'A'), (331, 33, 'Dedos', 'A'), (332, 33, 'Muneca', 'A'),
     (41, 4, 'Pecho', 'A'), (42, 4, 'Pulmones', 'A'), (43, 4, 'Corazon', 'A'), (44, 4, 'Mamas', 'A'),
     (51, 5, 'Estomago', 'A'), (52, 5, 'Higado', 'A'), (53, 5, 'Intestinos', 'A'), (54, 5, 'Rinones', 'A'),
+    (55, 5, 'Vesicula biliar', 'A'), (56, 5, 'Pancreas', 'A'), (57, 5, 'Bazo', 'A'), (58, 5, 'Apendice', 'A'), (59, 5, 'Colon', 'A'),
+    (510, 5, 'Ombligo', 'A'), (511, 5, 'Recto', 'A'), (512, 5, 'Pared abdominal', 'A'),
     (61, 6, 'Pene', 'M'), (62, 6, 'Testiculos', 'M'),
     (64, 6, 'Utero', 'F'), (65, 6, 'Ovarios', 'F'), (66, 6, 'Vagina', 'F'), (67, 6, 'Vias urinarias', 'A'),
     (671, 67, 'Vejiga', 'A'), (672, 67, 'Uretra', 'A'), (673, 67, 'Prostata', 'M'),
@@ -103,7 +105,9 @@ INSERT INTO sintoma (idparte, descripcion, sexo) VALUES
     (64, 'Dolor menstrual', 'F'), (65, 'Dolor pelvico', 'F'), (66, 'Flujo vaginal', 'F'),
     (67, 'Orina turbia', 'A'), (671, 'Ardor al orinar', 'A'), (672, 'Goteo', 'A'),
     (71, 'Dolor de cadera', 'A'), (72, 'Calambres', 'A'), (73, 'Dolor de rodilla', 'A'), (74, 'Varices', 'A'),
-    (81, 'Esguince', 'A'), (82, 'Dolor plantar', 'A'), (83, 'Una encarnada', 'A');
+    (81, 'Esguince', 'A'), (82, 'Dolor plantar', 'A'), (83, 'Una encarnada', 'A'),
+    (55, 'Colico biliar', 'A'), (56, 'Dolor en barra', 'A'), (57, 'Dolor bajo las costillas izquierdas', 'A'), (58, 'Dolor en fosa iliaca derecha', 'A'),
+    (59, 'Distension abdominal', 'A'), (510, 'Hernia umbilical', 'A'), (511, 'Sangrado rectal', 'A'), (512, 'Hernia', 'A');
 
 -- Indications (tipo 1) and medicines (tipo 2); the page shows and sends back the name.
 CREATE TABLE tratamiento (
@@ -112,12 +116,12 @@ CREATE TABLE tratamiento (
     existencia INT NOT NULL DEFAULT 0
 );
 
--- A saved consultation: usuario is what the page sends.
+-- A saved consultation: usuario is the signed-in doctor who saved it.
 CREATE TABLE consulta (
     idconsulta INT AUTO_INCREMENT PRIMARY KEY,
     fecha DATETIME NOT NULL,
     idpaciente INT NOT NULL,
-    usuario INT NOT NULL,
+    usuario VARCHAR(50) NOT NULL,
     FOREIGN KEY (idpaciente) REFERENCES paciente (idpaciente)
 );
 
@@ -149,9 +153,9 @@ INSERT INTO tratamiento (nombre, tipo, existencia) VALUES
 -- Earlier consultations: two of Juan Perez, so that his history is a slider before any save,
 -- and one of Ana Torres, whose history has two slides after a save.
 INSERT INTO consulta (idconsulta, fecha, idpaciente, usuario) VALUES
-    (1, '2026-09-14 09:30:00', 1, 1),
-    (2, '2026-11-20 10:15:00', 1, 1),
-    (3, '2026-10-02 16:40:00', 4, 1);
+    (1, '2026-09-14 09:30:00', 1, 'drlopez'),
+    (2, '2026-11-20 10:15:00', 1, 'drlopez'),
+    (3, '2026-10-02 16:40:00', 4, 'drgarcia');
 INSERT INTO consultasintoma (idconsulta, idsintoma, observaciones)
     SELECT 1, idsintoma, 'Al agacharse' FROM sintoma WHERE descripcion = 'Dolor lumbar'
     UNION ALL SELECT 2, idsintoma, 'Seca, por las noches' FROM sintoma WHERE descripcion = 'Tos'
