@@ -589,7 +589,7 @@ Namespace ASP
                 vbCrLf &
                 "        }" & vbCrLf &
                 vbCrLf &
-                "        function historialno(msg) { }" & vbCrLf &
+                "        function historialno(msg) { mensajeerror(msg.responseText); }" & vbCrLf &
                 vbCrLf &
                 "        /*INICIO DEL DOCUMENT READY*/" & vbCrLf &
                 vbCrLf &
@@ -839,7 +839,7 @@ Namespace ASP
                 "                    source: function (request, response) {" & vbCrLf &
                 "                        $.ajax({" & vbCrLf &
                 "                            url: ""../WSConsultamedica.asmx/ConsultaTratamiento""," & vbCrLf &
-                "                            data: ""{ 'busqueda': '"" + request.term + ""','opcion': 1 }""," & vbCrLf &
+                "                            data: ""{ 'busqueda': "" + JSON.stringify(request.term) + "",'opcion': 1 }""," & vbCrLf &
                 "                            dataType: ""json""," & vbCrLf &
                 "                            type: ""POST""," & vbCrLf &
                 "                            contentType: ""application/json; charset=utf-8""," & vbCrLf &
@@ -865,7 +865,7 @@ Namespace ASP
                 "                    source: function (request, response) {" & vbCrLf &
                 "                        $.ajax({" & vbCrLf &
                 "                            url: ""../WSConsultamedica.asmx/ConsultaTratamiento""," & vbCrLf &
-                "                            data: ""{ 'busqueda': '"" + request.term + ""','opcion': 2 }""," & vbCrLf &
+                "                            data: ""{ 'busqueda': "" + JSON.stringify(request.term) + "",'opcion': 2 }""," & vbCrLf &
                 "                            dataType: ""json""," & vbCrLf &
                 "                            type: ""POST""," & vbCrLf &
                 "                            contentType: ""application/json; charset=utf-8""," & vbCrLf &
