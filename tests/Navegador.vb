@@ -33,6 +33,11 @@ Module Navegador
         Dim acciones As New Interactions.Actions(navegador)
         acciones.ScrollToElement(imagen).Perform()
         acciones.MoveToElement(imagen, x - imagen.Size.Width \ 2, y - imagen.Size.Height \ 2).Click().Perform()
+        Return SubPartesMostradas(navegador)
+    End Function
+
+    ''' <summary>Waits for the subparts box that a click on the body map opens, and returns its links.</summary>
+    Function SubPartesMostradas(ByVal navegador As ChromeDriver) As IWebElement()
         Esperar(navegador, Function() navegador.FindElement(By.Id("divsubpartes")).Displayed)
         Return navegador.FindElements(By.CssSelector("#detalledepartes a")).ToArray()
     End Function
