@@ -66,7 +66,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control2() As LiteralControl
-            Dim literal As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 vbCrLf &
                 "<!doctype html>" & vbCrLf &
                 "<html lang=""en"">" & vbCrLf &
@@ -1290,7 +1290,6 @@ Namespace ASP
                 vbCrLf &
                 vbCrLf &
                 "<body>" & vbCrLf)
-            Return literal
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1300,7 +1299,7 @@ Namespace ASP
             ' as no patient chosen. The literal ends inside an open paragraph after the caption,
             ' so the user label added next renders as the name and the following literal closes
             ' the paragraph.
-            Dim literal As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 vbTab & "<header id=""header"">" & vbCrLf &
                 vbTab & vbTab & "<hgroup>" & vbCrLf &
                 vbTab & vbTab & vbTab & "<h1 class=""site_title""><a href=""menu.aspx"">VIDA * PLENA Online</a></h1>" & vbCrLf &
@@ -1312,7 +1311,6 @@ Namespace ASP
                 vbTab & "<section id=""secondary_bar"">" & vbCrLf &
                 vbTab & vbTab & "<div class=""user"">" & vbCrLf &
                 vbTab & vbTab & vbTab & "<p>Usuario Conectado: ")
-            Return literal
         End Function
 
         ''' <summary>
@@ -1341,7 +1339,7 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control4() As LiteralControl
-            Dim literal As New LiteralControl("</p>" & vbCrLf &
+            Return New LiteralControl("</p>" & vbCrLf &
                 vbTab & vbTab & vbTab & "<!-- <a class=""logout_user"" href=""#"" title=""Logout"">Logout</a> -->" & vbCrLf &
                 vbTab & vbTab & "</div>" & vbCrLf &
                 vbTab & vbTab & "<div class=""breadcrumbs_container"">" & vbCrLf &
@@ -1710,7 +1708,6 @@ Namespace ASP
                 vbCrLf &
                 "    </div>" & vbCrLf &
                 vbCrLf)
-            Return literal
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
@@ -1722,18 +1719,13 @@ Namespace ASP
             ' this form.
             formulario = form
             form.ID = "formulario"
-            Dim headerLiteral As LiteralControl = __BuildControl__control3()
-            Dim userLabel As Label
-            Dim bodyLiteral As LiteralControl
             Dim parser As IParserAccessor = form
             ' Must be added before the label so the caption precedes the user name.
-            parser.AddParsedSubObject(headerLiteral)
-            userLabel = __BuildControlidusuario()
+            parser.AddParsedSubObject(__BuildControl__control3())
             ' The label goes between the two literals; moving it splits the paragraph it renders
             ' in.
-            parser.AddParsedSubObject(userLabel)
-            bodyLiteral = __BuildControl__control4()
-            parser.AddParsedSubObject(bodyLiteral)
+            parser.AddParsedSubObject(__BuildControlidusuario())
+            parser.AddParsedSubObject(__BuildControl__control4())
             Return form
         End Function
 
@@ -1743,11 +1735,10 @@ Namespace ASP
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
         Private Function __BuildControl__control5() As LiteralControl
-            Dim literal As New LiteralControl(vbCrLf &
+            Return New LiteralControl(vbCrLf &
                 "</body>" & vbCrLf &
                 vbCrLf &
                 "</html>" & vbCrLf)
-            Return literal
         End Function
 
         ''' <summary>
@@ -1759,15 +1750,10 @@ Namespace ASP
             ' Runs before any control is built, so Culture and UICulture are already set while the
             ' tree is created.
             Me.InitializeCulture()
-            Dim headLiteral As LiteralControl = __BuildControl__control2()
-            Dim form As HtmlForm
-            Dim endLiteral As LiteralControl
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(headLiteral)
-            form = __BuildControlformulario()
-            parser.AddParsedSubObject(form)
-            endLiteral = __BuildControl__control5()
-            parser.AddParsedSubObject(endLiteral)
+            parser.AddParsedSubObject(__BuildControl__control2())
+            parser.AddParsedSubObject(__BuildControlformulario())
+            parser.AddParsedSubObject(__BuildControl__control5())
         End Sub
 
         ''' <summary>
