@@ -1315,7 +1315,7 @@ Namespace ASP
 
         ''' <summary>
         ''' Label that shows the connected user. The script reads it by the client id idusuario and
-        ''' sends its text as the user to the waiting-list and doctor services, so the ID must stay
+        ''' sends its text as the user to the waiting-list, doctor and save services, so the ID must stay
         ''' as it is and the label must not move into a naming container.
         ''' </summary>
         <System.Diagnostics.DebuggerNonUserCode()>
